@@ -10,13 +10,12 @@ Module Module1
         ' Command() returns the whole argument string, so only a lone, exact switch acts; anything
         ' else leaves the registry untouched.
         If Command() = "-disablethumbs" Or Command() = "-enablethumbs" Then
-            ' GetValue returns Nothing only when the key is missing, so the "1" default turns this
-            ' into a key-existence test that lets OpenSubKey below find the key.
-            If GetValue("HKEY_CURRENT_USER\Software\Policies\Microsoft\Windows\Explorer", "DisableThumbsDBOnNetworkFolders", "1") = Nothing Then
+            ' Create each key where it is missing, so that OpenSubKey below finds it.
+            If CurrentUser.OpenSubKey("Software\Policies\Microsoft\Windows\Explorer\") Is Nothing Then
                 CurrentUser.CreateSubKey("Software\Policies\Microsoft\Windows\Explorer\")
             End If
 
-            If GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", "DisableThumbnailCache", "1") = Nothing Then
+            If CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced\") Is Nothing Then
                 CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced\")
             End If
 

@@ -46,7 +46,7 @@ Public Class Form1
     Dim StopOperation As Boolean
     Dim TimeSpent As Integer
     Dim FilesFound As Integer
-    Dim FilesKB As Long
+    Dim FilesKB As Double
     Dim Listing As Boolean
 
     ' The Start Button

@@ -1,0 +1,108 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+' Runs the program as its start does, answers its dialogs and keeps its settings.ini as found.
+Module Ui
+
+    Private program As Thread
+
+    ' "mono thumbsremover.exe": My.Application's Main opens Form1, here on a thread of its own.
+    Function StartProgram() As Form1
+        program = New Thread(Sub() AppDomain.CurrentDomain.ExecuteAssembly(GetType(Form1).Assembly.Location))
+        program.Start()
+        Return WaitFor(Function() Application.OpenForms.Cast(Of Form).OfType(Of Form1).FirstOrDefault(Function(f) f.Visible))
+    End Function
+
+    Sub CloseProgram(ByVal form As Form1)
+        form.Invoke(Sub() form.Close())
+        program.Join()
+    End Sub
+
+    Sub OnUi(ByVal form As Form, ByVal action As Action)
+        form.Invoke(action)
+    End Sub
+
+    ' Returns once the program's thread has finished what it was doing, such as a click.
+    Sub Settle(ByVal form As Form)
+        OnUi(form, Sub()
+                   End Sub)
+    End Sub
+
+    ' Polls for up to 30 seconds for a value that is not Nothing.
+    Function WaitFor(Of T As Class)(ByVal value As Func(Of T)) As T
+        Dim deadline As Date = Now.AddSeconds(30)
+        Do
+            Try
+                Dim found As T = value()
+                If found IsNot Nothing Then Return found
+            Catch ex As InvalidOperationException ' a collection changed by the program's thread
+            End Try
+            If Now > deadline Then Throw New TimeoutException()
+            Thread.Sleep(50)
+        Loop
+    End Function
+
+    Sub WaitUntil(ByVal condition As Func(Of Boolean))
+        WaitFor(Function() If(condition(), "", Nothing))
+    End Sub
+
+    ' Waits for a dialog (a message box or the folder dialog), clicks its button and returns its
+    ' caption and message.
+    Function Answer(ByVal button As String) As String
+        Dim box As Form = WaitFor(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) TypeOf f IsNot Form1 AndAlso f.Visible))
+        Dim message As FieldInfo = box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Dim said As String = box.Text & ": " & If(message Is Nothing, "", message.GetValue(box))
+        Dim buttons = box.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control).Concat({c}))
+        OnUi(box, Sub() buttons.OfType(Of Button).First(Function(b) b.Text = button).PerformClick())
+        WaitUntil(Function() Not box.Visible)
+        Return said
+    End Function
+
+    ' Started as "ThumbsRemover.Tests.exe "scan: <folder>"", as the Explorer menu starts the program:
+    ' prints each folder and size that the scan started from the command line lists.
+    Sub Main()
+        Dim form As Form1 = StartProgram()
+        WaitUntil(Function() form.ToolStripStatusLabel1.Text = "Done")
+        For Each item As ListViewItem In form.ListBox1.Items
+            Console.WriteLine(item.Text & " " & item.SubItems(1).Text)
+        Next
+        CloseProgram(form)
+    End Sub
+
+    Function SettingsIni() As String
+        If Environment.OSVersion.Version.Major = 6 Then
+            Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "Thumbs Remover", "settings.ini")
+        End If
+        Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "settings.ini")
+    End Function
+
+End Module
+
+' Each test starts with no settings.ini, as on a first start, and leaves the one it found.
+Public MustInherit Class ProgramTest
+    Implements IDisposable
+
+    Private ReadOnly found As Byte()
+
+    Protected Sub New()
+        If File.Exists(SettingsIni) Then
+            found = File.ReadAllBytes(SettingsIni)
+            File.Delete(SettingsIni)
+        End If
+    End Sub
+
+    Protected Sub WriteSettings(ByVal ini As String)
+        Directory.CreateDirectory(Path.GetDirectoryName(SettingsIni))
+        File.WriteAllText(SettingsIni, ini)
+    End Sub
+
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        If found IsNot Nothing Then
+            File.WriteAllBytes(SettingsIni, found)
+        ElseIf File.Exists(SettingsIni) Then
+            File.Delete(SettingsIni)
+        End If
+    End Sub
+
+End Class
