@@ -23,14 +23,6 @@ Public Class ScanTests
         MyBase.Dispose()
     End Sub
 
-    ' Button2: the folder dialog's choice becomes the starting scan path.
-    Private Sub ChooseFolder(ByVal folder As String)
-        OnUi(form, Sub() form.FolderBrowserDialog1.SelectedPath = folder)
-        form.BeginInvoke(Sub() form.Button2.PerformClick())
-        Answer("OK")
-        Assert.Equal(folder, form.SearchTextBox.Text)
-    End Sub
-
     Private Sub Scan()
         OnUi(form, Sub() form.Button1.PerformClick())
         WaitUntil(Function() form.ToolStripStatusLabel1.Text = "Done")
@@ -46,7 +38,8 @@ Public Class ScanTests
 
     <Fact>
     Public Sub ScanListsEachFolderHoldingThumbsDbWithItsSize()
-        ChooseFolder(root)
+        ChooseFolder(form, root)
+        Assert.Equal(root, form.SearchTextBox.Text)
         Scan()
         Assert.Equal(found.Select(Function(f) f & " 1.5 KB"), Listed())
         Assert.Equal("Files found: 3", form.ToolStripStatusLabel2.Text)
@@ -57,13 +50,13 @@ Public Class ScanTests
     <Fact>
     Public Sub ScanWarnsOfAMissingPathAndOfNothingFound()
         Dim gone As String = Path.Combine(root, "d", "e")
-        ChooseFolder(gone)
+        ChooseFolder(form, gone)
         Directory.Delete(gone)
-        form.BeginInvoke(Sub() form.Button1.PerformClick())
-        Assert.Equal("Thumbs Remover: Attention: the starting scan path doesn't exist.", Answer("OK"))
+        Assert.Equal("Thumbs Remover: Attention: the starting scan path doesn't exist.", _
+                     ClickAnswering(form, Sub() form.Button1.PerformClick(), "OK"))
 
-        ChooseFolder(Path.Combine(root, "d"))
-        form.BeginInvoke(Sub() form.Button1.PerformClick())
+        ChooseFolder(form, Path.Combine(root, "d"))
+        OnUi(form, Sub() form.Button1.PerformClick())
         Assert.Equal("Thumbs Remover: No deletable files found.", Answer("OK"))
         WaitUntil(Function() form.ToolStripStatusLabel1.Text = "Done")
         Assert.Empty(Listed())
@@ -72,7 +65,7 @@ Public Class ScanTests
 
     <Fact>
     Public Sub PauseHoldsTheScanAndStartResumesIt()
-        ChooseFolder(root)
+        ChooseFolder(form, root)
         OnUi(form, Sub()
                        form.Button1.PerformClick()
                        form.Button8.PerformClick()
@@ -89,46 +82,42 @@ Public Class ScanTests
 
     <Fact>
     Public Sub StopAsksThenListsWhatWasFoundSoFar()
-        ChooseFolder(root)
-        form.BeginInvoke(Sub()
-                             form.Button1.PerformClick()
-                             form.Button7.PerformClick()
-                         End Sub)
-        Assert.Equal("Thumbs Remover: Are you sure you want to stop the current operation? Every file found up until now will be listed.", Answer("Yes"))
+        ChooseFolder(form, root)
+        Assert.Equal("Thumbs Remover: Are you sure you want to stop the current operation? Every file found up until now will be listed.", _
+                     ClickAnswering(form, Sub()
+                                              form.Button1.PerformClick()
+                                              form.Button7.PerformClick()
+                                          End Sub, "Yes"))
         WaitUntil(Function() form.ToolStripStatusLabel1.Text = "Done")
         Assert.Equal({root & " 1.5 KB"}, Listed())
     End Sub
 
     <Fact>
     Public Sub SelectAndDeleteTheCheckedFilesOnly()
-        ChooseFolder(root)
+        ChooseFolder(form, root)
         Scan()
         OnUi(form, Sub() form.Button6.PerformClick())
         Assert.Equal(3, form.ListBox1.CheckedItems.Count)
         OnUi(form, Sub() form.Button5.PerformClick())
         Assert.Equal(0, form.ListBox1.CheckedItems.Count)
 
-        form.BeginInvoke(Sub() form.Button3.PerformClick())
-        Assert.Equal("Thumbs Remover: You have not selected any file to delete.", Answer("OK"))
+        Assert.Equal("Thumbs Remover: You have not selected any file to delete.", _
+                     ClickAnswering(form, Sub() form.Button3.PerformClick(), "OK"))
 
         OnUi(form, Sub() form.ListBox1.Items(1).Checked = True)
-        form.BeginInvoke(Sub() form.Button3.PerformClick())
-        Answer("No")
+        ClickAnswering(form, Sub() form.Button3.PerformClick(), "No")
         Assert.Equal(found, ThumbsLeft())
-        form.BeginInvoke(Sub() form.Button3.PerformClick())
-        Answer("Yes")
-        Settle(form)
+        ClickAnswering(form, Sub() form.Button3.PerformClick(), "Yes")
         Assert.Equal({found(0), found(2)}, ThumbsLeft())
         Assert.Equal({found(0) & " 1.5 KB", found(2) & " 1.5 KB"}, Listed())
     End Sub
 
     <Fact>
     Public Sub DeleteAllRemovesEveryFileFound()
-        ChooseFolder(root)
+        ChooseFolder(form, root)
         Scan()
-        form.BeginInvoke(Sub() form.Button4.PerformClick())
-        Assert.Equal("Thumbs Remover: You will not be able to undone this operation, are you sure you want to continue?", Answer("Yes"))
-        Settle(form)
+        Assert.Equal("Thumbs Remover: You will not be able to undone this operation, are you sure you want to continue?", _
+                     ClickAnswering(form, Sub() form.Button4.PerformClick(), "Yes"))
         Assert.Empty(ThumbsLeft())
         Assert.Empty(Listed())
         Assert.False(form.Button3.Enabled Or form.Button4.Enabled)

@@ -11,7 +11,10 @@ Module Ui
     Function StartProgram() As Form1
         program = New Thread(Sub() AppDomain.CurrentDomain.ExecuteAssembly(GetType(Form1).Assembly.Location))
         program.Start()
-        Return WaitFor(Function() Application.OpenForms.Cast(Of Form).OfType(Of Form1).FirstOrDefault(Function(f) f.Visible))
+        Dim form As Form1 = WaitFor(Function() Application.OpenForms.Cast(Of Form).OfType(Of Form1).FirstOrDefault(Function(f) f.Visible))
+        OnUi(form, Sub()
+                   End Sub) ' once Form1_Load has run
+        Return form
     End Function
 
     Sub CloseProgram(ByVal form As Form1)
@@ -23,12 +26,6 @@ Module Ui
         form.Invoke(action)
     End Sub
 
-    ' Returns once the program's thread has finished what it was doing, such as a click.
-    Sub Settle(ByVal form As Form)
-        OnUi(form, Sub()
-                   End Sub)
-    End Sub
-
     ' Polls for up to 30 seconds for a value that is not Nothing.
     Function WaitFor(Of T As Class)(ByVal value As Func(Of T)) As T
         Dim deadline As Date = Now.AddSeconds(30)
@@ -36,7 +33,8 @@ Module Ui
             Try
                 Dim found As T = value()
                 If found IsNot Nothing Then Return found
-            Catch ex As InvalidOperationException ' a collection changed by the program's thread
+            Catch ex As InvalidOperationException ' the forms' list changed by the program's thread
+            Catch ex As NullReferenceException
             End Try
             If Now > deadline Then Throw New TimeoutException()
             Thread.Sleep(50)
@@ -46,6 +44,15 @@ Module Ui
     Sub WaitUntil(ByVal condition As Func(Of Boolean))
         WaitFor(Function() If(condition(), "", Nothing))
     End Sub
+
+    ' Does a click on the program's thread and answers the dialog it opens; returns the dialog's
+    ' words once the click is done.
+    Function ClickAnswering(ByVal form As Form, ByVal click As Action, ByVal button As String) As String
+        Dim clicked As IAsyncResult = form.BeginInvoke(click)
+        Dim said As String = Answer(button)
+        form.EndInvoke(clicked)
+        Return said
+    End Function
 
     ' Waits for a dialog (a message box or the folder dialog), clicks its button and returns its
     ' caption and message.
@@ -58,6 +65,12 @@ Module Ui
         WaitUntil(Function() Not box.Visible)
         Return said
     End Function
+
+    ' Button2: the folder dialog's choice becomes the starting scan path.
+    Sub ChooseFolder(ByVal form As Form1, ByVal folder As String)
+        OnUi(form, Sub() form.FolderBrowserDialog1.SelectedPath = folder)
+        ClickAnswering(form, Sub() form.Button2.PerformClick(), "OK")
+    End Sub
 
     ' Started as "ThumbsRemover.Tests.exe "scan: <folder>"", as the Explorer menu starts the program:
     ' prints each folder and size that the scan started from the command line lists.

@@ -491,6 +491,7 @@ Public Class Form1
         If builderLang.ToString = "True" Then
 
             CheckBox1.Checked = True
+            StartPosition = FormStartPosition.Manual
 
             GetPrivateProfileString("Window", "Top", (My.Computer.Screen.Bounds.Height - Height) / 2, builderLang, builderLang.Capacity, innerSettingsIni)
             Top = builderLang.ToString
