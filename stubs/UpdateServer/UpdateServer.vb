@@ -13,6 +13,7 @@ Module UpdateServer
         Dim latest As Long = CLng(args(1).Replace(".", ""))
         Dim listener As New TcpListener(IPAddress.Loopback, CInt(args(0)))
         listener.Start()
+        Console.WriteLine("Listening on 127.0.0.1:" & args(0))
 
         Do
             Using client As TcpClient = listener.AcceptTcpClient()
