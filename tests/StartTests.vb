@@ -10,8 +10,9 @@ Public Class StartTests
             Assert.Equal("Thumbs Remover 1.0.0", form.Label31.Text)
             Assert.Equal("Copyright © Vendorix", form.Label33.Text)
             Assert.NotNull(form.Icon)
-            Assert.NotNull(form.PictureBox1.Image)
-            Assert.NotNull(form.ButtonUpdates.Image)
+            Assert.All(AllControls(form).OfType(Of Button), Sub(b) Assert.NotNull(b.Image))
+            Assert.All(AllControls(form).OfType(Of PictureBox), Sub(p) Assert.NotNull(If(p.Image, p.BackgroundImage)))
+            Assert.All(form.ContextMenuStrip1.Items.OfType(Of ToolStripMenuItem), Sub(m) Assert.NotNull(m.Image))
             Assert.Equal("Ready", form.ToolStripStatusLabel1.Text)
         Finally
             CloseProgram(form)

@@ -60,8 +60,7 @@ Module Ui
         Dim box As Form = WaitFor(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) TypeOf f IsNot Form1 AndAlso f.Visible))
         Dim message As FieldInfo = box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
         Dim said As String = box.Text & ": " & If(message Is Nothing, "", message.GetValue(box))
-        Dim buttons = box.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control).Concat({c}))
-        OnUi(box, Sub() buttons.OfType(Of Button).First(Function(b) b.Text = button).PerformClick())
+        OnUi(box, Sub() AllControls(box).OfType(Of Button).First(Function(b) b.Text = button).PerformClick())
         WaitUntil(Function() Not box.Visible)
         Return said
     End Function
@@ -82,6 +81,10 @@ Module Ui
         Next
         CloseProgram(form)
     End Sub
+
+    Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) AllControls(c)).Concat({parent})
+    End Function
 
     Function SettingsIni() As String
         If Environment.OSVersion.Version.Major = 6 Then

@@ -183,8 +183,8 @@ Public Class Form1
                     Dim infoSubDir As New FileInfo(ThumbsPath)
                     FilesFoundList.Items.Add(objDirInfo1.FullName)
                     FilesFoundListDimension.Items.Add(infoSubDir.Length)
-                    If Language = "it" Then ToolStripStatusLabel2.Text = "Files trovati: " & FilesFoundList.Items.Count
-                    If Language = "en" Then ToolStripStatusLabel2.Text = "Files found: " & FilesFoundList.Items.Count
+                    If Language = "it" Then UpdateStatus(ToolStripStatusLabel2, "Files trovati: " & FilesFoundList.Items.Count)
+                    If Language = "en" Then UpdateStatus(ToolStripStatusLabel2, "Files found: " & FilesFoundList.Items.Count)
                 End If
 
                 ' Remove Directory Name from list
@@ -211,8 +211,8 @@ Public Class Form1
 
             Listing = True
 
-            If Language = "en" Then ToolStripStatusLabel1.Text = "Preparing results.."
-            If Language = "it" Then ToolStripStatusLabel1.Text = "Preparazione risultati.."
+            If Language = "en" Then UpdateStatus(ToolStripStatusLabel1, "Preparing results..")
+            If Language = "it" Then UpdateStatus(ToolStripStatusLabel1, "Preparazione risultati..")
 
             For i = 0 To FilesFoundList.Items.Count - 1
 
@@ -237,19 +237,19 @@ Public Class Form1
             FilesFoundList.Items.Clear()
             FilesFoundListDimension.Items.Clear()
 
-            If Language = "it" Then ToolStripStatusLabel3.Text = _
-            "Tempo impiegato: " & TimeSpent & " secondi"
+            If Language = "it" Then UpdateStatus(ToolStripStatusLabel3, _
+            "Tempo impiegato: " & TimeSpent & " secondi")
 
-            If Language = "en" Then ToolStripStatusLabel3.Text = _
-            "Time spent: " & TimeSpent & " seconds"
+            If Language = "en" Then UpdateStatus(ToolStripStatusLabel3, _
+            "Time spent: " & TimeSpent & " seconds")
 
         Else
             Timer1.Enabled = False
 
             If Language = "it" Then
 
-                ToolStripStatusLabel3.Text = _
-                "Tempo impiegato: " & TimeSpent & " secondi"
+                UpdateStatus(ToolStripStatusLabel3, _
+                "Tempo impiegato: " & TimeSpent & " secondi")
 
                 Invoke(New ShowMessageDelegate(AddressOf ShowMessage), _
                                     New Object() {"Nessun file eliminabile trovato."})
@@ -257,8 +257,8 @@ Public Class Form1
 
             If Language = "en" Then
 
-                ToolStripStatusLabel3.Text = _
-                "Time spent: " & TimeSpent & " seconds"
+                UpdateStatus(ToolStripStatusLabel3, _
+                "Time spent: " & TimeSpent & " seconds")
 
                 Invoke(New ShowMessageDelegate(AddressOf ShowMessage), _
                                     New Object() {"No deletable files found."})
@@ -268,27 +268,27 @@ Public Class Form1
         FilesFound = ListBox1.Items.Count
 
         If Language = "it" Then
-            ToolStripStatusLabel2.Text = "Files trovati: " & ListBox1.Items.Count
+            UpdateStatus(ToolStripStatusLabel2, "Files trovati: " & ListBox1.Items.Count)
 
             If FilesKB > 1024 Then
-                ToolStripStatusLabel4.Text = "Dimensione totale files: " & _
-                Format((FilesKB / 1024), "##,##0.00") + " MB"
+                UpdateStatus(ToolStripStatusLabel4, "Dimensione totale files: " & _
+                Format((FilesKB / 1024), "##,##0.00") + " MB")
             Else
-                ToolStripStatusLabel4.Text = "Dimensione totale files: " & _
-                Format(FilesKB, "##,##0.00") + " KB"
+                UpdateStatus(ToolStripStatusLabel4, "Dimensione totale files: " & _
+                Format(FilesKB, "##,##0.00") + " KB")
             End If
 
         End If
 
         If Language = "en" Then
-            ToolStripStatusLabel2.Text = "Files found: " & ListBox1.Items.Count
+            UpdateStatus(ToolStripStatusLabel2, "Files found: " & ListBox1.Items.Count)
 
             If FilesKB > 1024 Then
-                ToolStripStatusLabel4.Text = "Total files size: " & _
-                Format((FilesKB / 1024), "##,##0.00") + " MB"
+                UpdateStatus(ToolStripStatusLabel4, "Total files size: " & _
+                Format((FilesKB / 1024), "##,##0.00") + " MB")
             Else
-                ToolStripStatusLabel4.Text = "Total files size: " & _
-                Format(FilesKB, "##,##0.00") + " KB"
+                UpdateStatus(ToolStripStatusLabel4, "Total files size: " & _
+                Format(FilesKB, "##,##0.00") + " KB")
             End If
 
         End If
@@ -299,6 +299,11 @@ Public Class Form1
 
     Private Sub UpdateLabel(ByVal text As String)
         Label1.Text = text
+    End Sub
+
+    ' The search thread sets the status bar on the form's own thread.
+    Private Sub UpdateStatus(ByVal label As ToolStripStatusLabel, ByVal text As String)
+        Invoke(New MethodInvoker(Sub() label.Text = text))
     End Sub
 
     Private Sub AddItem(ByVal item As String, ByVal subitem As String)
