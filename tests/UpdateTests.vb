@@ -30,6 +30,7 @@ Public Class UpdateTests
         StartServer("1.0.0.0")
         Assert.Equal("Thumbs Remover - no new update available: No new update found, you are already using the latest version available.", _
                      ClickAnswering(form, Sub() form.ButtonUpdates.PerformClick(), "OK"))
+        WaitUntil(Function() form.ButtonUpdates.Enabled)
         server.Kill()
         server.WaitForExit()
 
