@@ -52,9 +52,9 @@ static int same_name(const char *a, size_t a_len, const char *b)
 }
 
 /* Finds key in [section]: value_start/value_end bound the rest of its line after "="; section_end
-   is where a new key of that section goes (NULL where the section is missing). Returns the key's
-   line or NULL. */
-static const char *find_key(const char *text, const char *section, const char *key,
+   is where a new key of that section goes (NULL where the section is missing). Returns whether the
+   key is there. */
+static int find_key(const char *text, const char *section, const char *key,
                             const char **value_start, const char **value_end, const char **section_end)
 {
     const char *line = text, *end, *name, *eq;
@@ -73,26 +73,27 @@ static const char *find_key(const char *text, const char *section, const char *k
             if (same_name(name, len, key)) {
                 *value_start = eq + 1;
                 *value_end = end;
-                return line;
+                return 1;
             }
         }
         line = *end ? end + 1 : end;
         if (in_section && len > 0)
             *section_end = line;
     }
-    return NULL;
+    return 0;
 }
 
 int GetPrivateProfileString(const char *lpAppName, const char *lpKeyName, const char *lpDefault,
                             char *lpReturnedString, int nSize, const char *lpFileName)
 {
     char path[4096];
-    char *text = read_file(lpFileName, path);
+    char *text;
     const char *from = lpDefault ? lpDefault : "", *to, *section_end;
     size_t len;
 
     if (nSize <= 0)
         return 0;
+    text = read_file(lpFileName, path);
     if (text && find_key(text, lpAppName, lpKeyName, &from, &to, &section_end))
         trimmed(from, to, &from, &len);
     else
