@@ -24,6 +24,7 @@ Module Module1
                 regk = CurrentUser.OpenSubKey("Software\Policies\Microsoft\Windows\Explorer\", True)
                 regk.SetValue("DisableThumbsDBOnNetworkFolders", 1, Microsoft.Win32.RegistryValueKind.DWord)
                 If OSVersion.Version.Minor > 1 Then
+                    regk.Close()
                     regk = CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced\", True)
                     regk.SetValue("DisableThumbnailCache", 1, Microsoft.Win32.RegistryValueKind.DWord)
                 End If
@@ -34,6 +35,7 @@ Module Module1
                 regk = CurrentUser.OpenSubKey("Software\Policies\Microsoft\Windows\Explorer\", True)
                 regk.SetValue("DisableThumbsDBOnNetworkFolders", 0, Microsoft.Win32.RegistryValueKind.DWord)
                 If OSVersion.Version.Minor > 1 Then
+                    regk.Close()
                     regk = CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced\", True)
                     regk.SetValue("DisableThumbnailCache", 0, Microsoft.Win32.RegistryValueKind.DWord)
                 End If
