@@ -12,6 +12,7 @@ Module Ui
         program = New Thread(Sub() AppDomain.CurrentDomain.ExecuteAssembly(GetType(Form1).Assembly.Location))
         program.Start()
         Dim form As Form1 = WaitFor(Function() Application.OpenForms.Cast(Of Form).OfType(Of Form1).FirstOrDefault(Function(f) f.Visible))
+        WaitUntil(Function() form.Label31.Text <> "") ' set at the end of Form1_Load, which may answer other calls before
         OnUi(form, Sub()
                    End Sub) ' once Form1_Load has run
         Return form
