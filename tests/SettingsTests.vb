@@ -40,4 +40,19 @@ Public Class SettingsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub WithoutTheSavedScanPathItStartsAtTheCurrentFoldersRoot()
+        WriteSettings("[Settings]" & vbCrLf & "SaveSF=False" & vbCrLf)
+        Dim current As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = "/"
+        Try
+            Dim form As Form1 = StartProgram()
+            Assert.Equal("/", form.SearchTextBox.Text)
+            CloseProgram(form)
+            Assert.Contains("ScanFolder=/" & vbCrLf, File.ReadAllText(SettingsIni))
+        Finally
+            Environment.CurrentDirectory = current
+        End Try
+    End Sub
+
 End Class

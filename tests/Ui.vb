@@ -88,7 +88,7 @@ Module Ui
     End Function
 
     Function SettingsIni() As String
-        If Environment.OSVersion.Version.Major = 6 Then
+        If Environment.OSVersion.Version.Major >= 6 Then
             Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "Thumbs Remover", "settings.ini")
         End If
         Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "settings.ini")

@@ -5,9 +5,11 @@ Public Class UpdateTests
 
     Private ReadOnly form As Form1 = StartProgram()
     Private server As Process
+    Private buttonSetElsewhere As Boolean
 
     Public Sub New()
         OnUi(form, Sub() form.TabControl1.SelectedTab = form.TabPage2)
+        AddHandler form.ButtonUpdates.EnabledChanged, Sub() buttonSetElsewhere = buttonSetElsewhere Or form.InvokeRequired
     End Sub
 
     Private Sub StartServer(ByVal latest As String)
@@ -39,6 +41,7 @@ Public Class UpdateTests
                      "You can install the update right after the download or later on.", _
                      ClickAnswering(form, Sub() form.ButtonUpdates.PerformClick(), "No"))
         WaitUntil(Function() form.ButtonUpdates.Enabled)
+        Assert.False(buttonSetElsewhere) ' the check sets the button on the form's own thread
     End Sub
 
     <Fact>

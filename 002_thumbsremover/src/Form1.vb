@@ -244,7 +244,7 @@ Public Class Form1
             "Time spent: " & TimeSpent & " seconds")
 
         Else
-            Timer1.Enabled = False
+            Invoke(New MethodInvoker(Sub() Timer1.Enabled = False))
 
             If Language = "it" Then
 
@@ -350,7 +350,7 @@ Public Class Form1
     ' The Form Closing event
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If SearchThread.IsAlive Then
-            If SearchThread.ThreadState = (ThreadState.Background Or ThreadState.Suspended) Then
+            If (SearchThread.ThreadState And ThreadState.Suspended) = ThreadState.Suspended Then
                 SearchThread.Resume()
             End If
             SearchThread.Abort()
@@ -358,7 +358,7 @@ Public Class Form1
 
         Dim innerSettingsIni As String
 
-        If System.Environment.OSVersion.Version.Major = 6 Then
+        If System.Environment.OSVersion.Version.Major >= 6 Then
 
             If My.Application.Info.DirectoryPath.IndexOf(System.Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)) > -1 Then
                 If Not Directory.Exists(System.Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) + "\Thumbs Remover") Then
@@ -398,7 +398,7 @@ Public Class Form1
         If CheckBox4.Checked Then
             WritePrivateProfileString("Settings", "ScanFolder", SearchTextBox.Text, innerSettingsIni)
         Else
-            WritePrivateProfileString("Settings", "ScanFolder", Environment.CurrentDirectory.Remove(3), innerSettingsIni)
+            WritePrivateProfileString("Settings", "ScanFolder", Strings.Left(Environment.CurrentDirectory, 3), innerSettingsIni)
         End If
 
 
@@ -422,7 +422,7 @@ Public Class Form1
 
         Dim builderLang As System.Text.StringBuilder = New System.Text.StringBuilder(255)
 
-        If System.Environment.OSVersion.Version.Major = 6 Then
+        If System.Environment.OSVersion.Version.Major >= 6 Then
             If My.Application.Info.DirectoryPath.IndexOf(System.Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)) > -1 Then
                 innerSettingsIni = System.Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) + "\Thumbs Remover\settings.ini"
             Else
@@ -469,7 +469,7 @@ Public Class Form1
             End If
         Else
             CheckBox3.Checked = False
-            SearchTextBox.Text = Environment.CurrentDirectory.Remove(3)
+            SearchTextBox.Text = Strings.Left(Environment.CurrentDirectory, 3)
         End If
 
         StartDir = SearchTextBox.Text
@@ -767,12 +767,9 @@ ErrGest:
 
     Private Sub SearchUpdatesThread1()
 
-        Control.CheckForIllegalCrossThreadCalls = False
+        If Language = "en" Then SetButtonUpdates("Checking for updates..", False)
+        If Language = "it" Then SetButtonUpdates("Controllo aggionamenti in corso..", False)
 
-        If Language = "en" Then ButtonUpdates.Text = "Checking for updates.."
-        If Language = "it" Then ButtonUpdates.Text = "Controllo aggionamenti in corso.."
-
-        ButtonUpdates.Enabled = False
         On Error GoTo ErrGest
 
         Dim WebPath As String = "http://www.vendorix.example/updates/update.php?id=tr&version=" & My.Application.Info.Version.Major & My.Application.Info.Version.Minor & My.Application.Info.Version.Build & My.Application.Info.Version.Revision
@@ -794,9 +791,9 @@ ErrGest:
         Dim sayUpdt As DialogResult
 
         If Not responseHTML = "false" Then
-            If Language = "en" Then sayUpdt = MessageBox.Show(Me, "A new update is available for this software, do you want to download it now?" & vbLf & "You can install the update right after the download or later on.", _
+            If Language = "en" Then sayUpdt = ShowOnForm("A new update is available for this software, do you want to download it now?" & vbLf & "You can install the update right after the download or later on.", _
             My.Application.Info.Title & " - new update available", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
-            If Language = "it" Then sayUpdt = MessageBox.Show(Me, "E' disponibile un nuovo aggiornamento per il programma, si desidera scaricarlo ora?" & vbLf & "Sarà possibile eseguire l'installazione dopo il download o in un altro momento.", _
+            If Language = "it" Then sayUpdt = ShowOnForm("E' disponibile un nuovo aggiornamento per il programma, si desidera scaricarlo ora?" & vbLf & "Sarà possibile eseguire l'installazione dopo il download o in un altro momento.", _
             My.Application.Info.Title & " - nuovo aggiornamento disponibile", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
 
             If sayUpdt = Windows.Forms.DialogResult.Yes Then
@@ -806,31 +803,51 @@ ErrGest:
                 End If
             End If
         Else
-            If Language = "en" Then MessageBox.Show(Me, "No new update found, you are already using the latest version available.", _
+            If Language = "en" Then ShowOnForm("No new update found, you are already using the latest version available.", _
             My.Application.Info.Title & " - no new update available", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            If Language = "it" Then MessageBox.Show(Me, "Nessun aggiornamento trovato, si sta già utilizzando l'ultima versione disponibile.", _
+            If Language = "it" Then ShowOnForm("Nessun aggiornamento trovato, si sta già utilizzando l'ultima versione disponibile.", _
             My.Application.Info.Title & " - nessun nuovo aggiornamento disponibile", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
-        If Language = "en" Then ButtonUpdates.Text = "Check for updates online"
-        If Language = "it" Then ButtonUpdates.Text = "Cerca aggionamenti online"
-        ButtonUpdates.Enabled = True
+        If Language = "en" Then SetButtonUpdates("Check for updates online", True)
+        If Language = "it" Then SetButtonUpdates("Cerca aggionamenti online", True)
 
         Exit Sub
 
 ErrGest:
+        If response IsNot Nothing Then response.Close()
+
         If Language = "en" Then
-            MessageBox.Show(Me, "There was an error during the update search procedure, check that you are properly connected to Internet and then try again.", _
+            ShowOnForm("There was an error during the update search procedure, check that you are properly connected to Internet and then try again.", _
                                 My.Application.Info.Title & " - connection error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ButtonUpdates.Text = "Check for updates online"
-            ButtonUpdates.Enabled = True
+            SetButtonUpdates("Check for updates online", True)
         End If
 
-        If Language = "it" Then MessageBox.Show(Me, "Si è verificato un errore durante la procedura di ricerca degli" & vbLf & "aggiornamenti, controllare di essere connessi ad internet e" & vbLf & "riprovare in un secondo momento.", _
+        If Language = "it" Then ShowOnForm("Si è verificato un errore durante la procedura di ricerca degli" & vbLf & "aggiornamenti, controllare di essere connessi ad internet e" & vbLf & "riprovare in un secondo momento.", _
             My.Application.Info.Title & " - errore di connessione", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        If Language = "it" Then ButtonUpdates.Text = "Cerca aggionamenti online"
-        If Language = "it" Then ButtonUpdates.Enabled = True
+        If Language = "it" Then SetButtonUpdates("Cerca aggionamenti online", True)
     End Sub
+
+    ' The update check's thread sets its button and shows its messages on the form's own thread.
+    Private Sub SetButtonUpdates(ByVal text As String, ByVal enabled As Boolean)
+        If InvokeRequired Then
+            Invoke(New Action(Of String, Boolean)(AddressOf SetButtonUpdates), text, enabled)
+            Exit Sub
+        End If
+
+        ButtonUpdates.Text = text
+        ButtonUpdates.Enabled = enabled
+    End Sub
+
+    Private Function ShowOnForm(ByVal text As String, ByVal caption As String, ByVal buttons As MessageBoxButtons, ByVal icon As MessageBoxIcon, _
+                                Optional ByVal defaultButton As MessageBoxDefaultButton = MessageBoxDefaultButton.Button1) As DialogResult
+        If InvokeRequired Then
+            Return Invoke(New Func(Of String, String, MessageBoxButtons, MessageBoxIcon, MessageBoxDefaultButton, DialogResult)(AddressOf ShowOnForm), _
+                          text, caption, buttons, icon, defaultButton)
+        End If
+
+        Return MessageBox.Show(Me, text, caption, buttons, icon, defaultButton)
+    End Function
 
     Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
         If (e.Button = Windows.Forms.MouseButtons.Left) Then
