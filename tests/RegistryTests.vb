@@ -1,6 +1,6 @@
 Imports Microsoft.Win32
 
-' Jobs 10, 11 and 17: the Explorer menu entries and the helper's thumbnail values, in HKCU.
+' The Explorer menu entries and the helper's thumbnail values, in HKCU.
 Public Class RegistryTests
     Inherits ProgramTest
 

@@ -1,4 +1,4 @@
-' Jobs 2 to 9: choosing the folder, scanning, pausing, stopping, selecting and deleting.
+' Choosing the folder, scanning, pausing, stopping, selecting and deleting.
 Public Class ScanTests
     Inherits ProgramTest
 

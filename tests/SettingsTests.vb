@@ -1,4 +1,4 @@
-' Jobs 12 and 13: the language, and the preferences kept in settings.ini.
+' The language, and the preferences kept in settings.ini.
 Public Class SettingsTests
     Inherits ProgramTest
 

@@ -1,4 +1,4 @@
-' Job 15: the update check, answered by the update server's stand-in on the port that http_proxy
+' The update check, answered by the update server's stand-in on the port that http_proxy
 ' names.
 Public Class UpdateTests
     Inherits ProgramTest
