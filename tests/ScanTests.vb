@@ -29,7 +29,7 @@ Public Class ScanTests
     End Sub
 
     Private Function Listed() As String()
-        Return form.ListBox1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & " " & i.SubItems(1).Text).ToArray()
+        Return form.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & " " & i.SubItems(1).Text).ToArray()
     End Function
 
     Private Function ThumbsLeft() As String()
@@ -97,14 +97,14 @@ Public Class ScanTests
         ChooseFolder(form, root)
         Scan()
         OnUi(form, Sub() form.Button6.PerformClick())
-        Assert.Equal(3, form.ListBox1.CheckedItems.Count)
+        Assert.Equal(3, form.ListView1.CheckedItems.Count)
         OnUi(form, Sub() form.Button5.PerformClick())
-        Assert.Equal(0, form.ListBox1.CheckedItems.Count)
+        Assert.Equal(0, form.ListView1.CheckedItems.Count)
 
         Assert.Equal("Thumbs Remover: You have not selected any file to delete.", _
                      ClickAnswering(form, Sub() form.Button3.PerformClick(), "OK"))
 
-        OnUi(form, Sub() form.ListBox1.Items(1).Checked = True)
+        OnUi(form, Sub() form.ListView1.Items(1).Checked = True)
         ClickAnswering(form, Sub() form.Button3.PerformClick(), "No")
         Assert.Equal(found, ThumbsLeft())
         ClickAnswering(form, Sub() form.Button3.PerformClick(), "Yes")

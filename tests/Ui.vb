@@ -77,7 +77,7 @@ Module Ui
     Sub Main()
         Dim form As Form1 = StartProgram()
         WaitUntil(Function() form.ToolStripStatusLabel1.Text = "Done")
-        For Each item As ListViewItem In form.ListBox1.Items
+        For Each item As ListViewItem In form.ListView1.Items
             Console.WriteLine(item.Text & " " & item.SubItems(1).Text)
         Next
         CloseProgram(form)

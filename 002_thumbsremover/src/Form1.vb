@@ -106,7 +106,7 @@ Public Class Form1
             Button5.Enabled = False
             Button6.Enabled = False
 
-            ListBox1.Items.Clear()
+            ListView1.Items.Clear()
             TimeSpent = 0
 
             Button7.Enabled = True
@@ -127,8 +127,8 @@ Public Class Form1
                 ToolStripStatusLabel4.Text = "Total file size: ..."
             End If
 
-            ListBox1.BeginUpdate()
-            ListBox1.Enabled = False
+            ListView1.BeginUpdate()
+            ListView1.Enabled = False
 
             Listing = False
             SearchThread = New Thread(AddressOf DoSearch)
@@ -265,10 +265,10 @@ Public Class Form1
             End If
         End If
 
-        FilesFound = ListBox1.Items.Count
+        FilesFound = ListView1.Items.Count
 
         If Language = "it" Then
-            UpdateStatus(ToolStripStatusLabel2, "Files trovati: " & ListBox1.Items.Count)
+            UpdateStatus(ToolStripStatusLabel2, "Files trovati: " & ListView1.Items.Count)
 
             If FilesKB > 1024 Then
                 UpdateStatus(ToolStripStatusLabel4, "Dimensione totale files: " & _
@@ -281,7 +281,7 @@ Public Class Form1
         End If
 
         If Language = "en" Then
-            UpdateStatus(ToolStripStatusLabel2, "Files found: " & ListBox1.Items.Count)
+            UpdateStatus(ToolStripStatusLabel2, "Files found: " & ListView1.Items.Count)
 
             If FilesKB > 1024 Then
                 UpdateStatus(ToolStripStatusLabel4, "Total files size: " & _
@@ -307,7 +307,7 @@ Public Class Form1
     End Sub
 
     Private Sub AddItem(ByVal item As String, ByVal subitem As String)
-        ListBox1.Items.Add(item).SubItems.Add(subitem)
+        ListView1.Items.Add(item).SubItems.Add(subitem)
         Application.DoEvents()
     End Sub
 
@@ -326,7 +326,7 @@ Public Class Form1
 
         ToolStripProgressBar1.Style = ProgressBarStyle.Blocks
 
-        If ListBox1.Items.Count > 0 Then
+        If ListView1.Items.Count > 0 Then
             Button3.Enabled = True
             Button4.Enabled = True
             Button5.Enabled = True
@@ -342,8 +342,8 @@ Public Class Form1
         If Language = "en" Then ToolStripStatusLabel1.Text = "Done"
         If Language = "it" Then ToolStripStatusLabel1.Text = "Fatto"
 
-        ListBox1.EndUpdate()
-        ListBox1.Enabled = True
+        ListView1.EndUpdate()
+        ListView1.Enabled = True
 
     End Sub
 
@@ -596,7 +596,7 @@ Public Class Form1
                     Button5.Enabled = False
                     Button6.Enabled = False
 
-                    ListBox1.Items.Clear()
+                    ListView1.Items.Clear()
 
                     Button7.Enabled = True
                     Button8.Enabled = True
@@ -646,7 +646,7 @@ Public Class Form1
 
         Dim ui As DialogResult
 
-        If ListBox1.CheckedItems.Count = 0 Then
+        If ListView1.CheckedItems.Count = 0 Then
             If Language = "it" Then MessageBox.Show(Me, "Non è stato selezionato nessun file da eliminare.", _
             Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             If Language = "en" Then MessageBox.Show(Me, "You have not selected any file to delete.", _
@@ -664,18 +664,18 @@ Public Class Form1
 
         TabControl1.Enabled = False
 
-        Do While ListBox1.CheckedItems.Count <> 0
+        Do While ListView1.CheckedItems.Count <> 0
             On Error GoTo ErrGest
 
-            If System.IO.File.Exists(ListBox1.CheckedItems(0).Text & "\Thumbs.db") = True Then
-                System.IO.File.Delete(ListBox1.CheckedItems(0).Text & "\Thumbs.db")
+            If System.IO.File.Exists(ListView1.CheckedItems(0).Text & "\Thumbs.db") = True Then
+                System.IO.File.Delete(ListView1.CheckedItems(0).Text & "\Thumbs.db")
             End If
 
-            ListBox1.CheckedItems(0).Remove()
+            ListView1.CheckedItems(0).Remove()
 
         Loop
 
-        If ListBox1.Items.Count = 0 Then
+        If ListView1.Items.Count = 0 Then
             Button3.Enabled = False
             Button4.Enabled = False
             Button5.Enabled = False
@@ -706,7 +706,7 @@ ErrGest:
 
         TabControl1.Enabled = False
 
-        For Each item As ListViewItem In ListBox1.Items
+        For Each item As ListViewItem In ListView1.Items
             On Error GoTo ErrGest
             If System.IO.File.Exists(item.Text & "\Thumbs.db") = True Then
                 System.IO.File.Delete(item.Text & "\Thumbs.db")
@@ -714,7 +714,7 @@ ErrGest:
 
         Next item
 
-        ListBox1.Items.Clear()
+        ListView1.Items.Clear()
 
         Button3.Enabled = False
         Button4.Enabled = False
@@ -736,8 +736,8 @@ ErrGest:
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim i As Integer
 
-        For i = 0 To ListBox1.Items.Count - 1
-            ListBox1.Items(i).Checked = True
+        For i = 0 To ListView1.Items.Count - 1
+            ListView1.Items(i).Checked = True
         Next i
     End Sub
 
@@ -745,8 +745,8 @@ ErrGest:
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim i As Integer
 
-        For i = 0 To ListBox1.Items.Count - 1
-            ListBox1.Items(i).Checked = False
+        For i = 0 To ListView1.Items.Count - 1
+            ListView1.Items(i).Checked = False
         Next i
     End Sub
 
@@ -899,7 +899,7 @@ ErrGest:
     End Sub
 
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        ListBox1.Columns(0).Width = ListBox1.Width - 92
+        ListView1.Columns(0).Width = ListView1.Width - 92
     End Sub
 
     Private Sub ConsentiAWindowsDiSalvareLeAnteprimeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnableThumbsmenu.Click
@@ -1104,8 +1104,8 @@ ErrGest:
 
             ToolTip1.SetToolTip(ButtonOptions, "Advanced options")
 
-            ListBox1.Columns(0).Text = "File path"
-            ListBox1.Columns(1).Text = "Size"
+            ListView1.Columns(0).Text = "File path"
+            ListView1.Columns(1).Text = "Size"
 
             GroupBox1.Text = "Starting scan path (subfolders included in the process)"
             GroupBox2.Text = "Deleting operations"
@@ -1196,8 +1196,8 @@ ErrGest:
 
             ToolTip1.SetToolTip(ButtonOptions, "Opzioni avanzate")
 
-            ListBox1.Columns(0).Text = "Percorso file"
-            ListBox1.Columns(1).Text = "Dimensione"
+            ListView1.Columns(0).Text = "Percorso file"
+            ListView1.Columns(1).Text = "Dimensione"
 
             GroupBox1.Text = "Percorso iniziale di scansione (verranno scansionate anche le sue sottocartelle)"
             GroupBox2.Text = "Operazioni di eliminazione"
