@@ -756,7 +756,7 @@ ErrGest:
     End Sub
 
 
-    Private Sub ButtonDonation_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDonation.Click
+    Private Sub ButtonDonation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDonation.Click
         Process.Start("http://www.vendorix.example/" + Language + "/donation.htm")
     End Sub
 
@@ -1030,7 +1030,7 @@ ErrGest:
         End If
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOptions.Click
+    Private Sub ButtonOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOptions.Click
 
         ContextMenuStrip1.Show(ButtonOptions, New System.Drawing.Point(0, ButtonOptions.Height))
 
@@ -1252,7 +1252,7 @@ ErrGest:
         End If
     End Sub
 
-    Private Sub ButtonReportBugs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSupport.Click
+    Private Sub ButtonSupport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSupport.Click
         Process.Start("http://www.vendorix.example/" + Language + "/support.htm")
     End Sub
 
