@@ -180,9 +180,9 @@ Public Class Form1
 
 
                 If File.Exists(ThumbsPath) Then
-                    Dim infoSubDir As New FileInfo(ThumbsPath)
+                    Dim ThumbsInfo As New FileInfo(ThumbsPath)
                     FilesFoundList.Items.Add(objDirInfo1.FullName)
-                    FilesFoundListDimension.Items.Add(infoSubDir.Length)
+                    FilesFoundListDimension.Items.Add(ThumbsInfo.Length)
                     If Language = "it" Then UpdateStatus(ToolStripStatusLabel2, "Files trovati: " & FilesFoundList.Items.Count)
                     If Language = "en" Then UpdateStatus(ToolStripStatusLabel2, "Files found: " & FilesFoundList.Items.Count)
                 End If
